@@ -1,9 +1,9 @@
 using System;
 using System.Text;
 
-namespace XorCodec
+namespace dorravan
 {
-    public class XorTransformer
+    public class eny
     {
         [STAThread]
         static void Main(string[] args)

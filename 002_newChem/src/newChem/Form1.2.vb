@@ -479,7 +479,7 @@ Partial Public Class Form1
         Dim r As New Random()
         For Cid As Integer = 1 To VcodeNum
             If iRnd <> -1 Then
-                r = New Random(Cid * iRnd * CInt(DateTime.Now.Ticks))
+                r = New Random(CInt(Cid * iRnd * (DateTime.Now.Ticks Mod Integer.MaxValue) Mod Integer.MaxValue))
             End If
             Dim rCode As Integer = r.Next(35)
             ' Two identical adjacent picks discard the whole code and start again, so no symbol

@@ -544,6 +544,9 @@ Partial Public Class Form1
         ' or documents.
         xmlSettings.DtdProcessing = DtdProcessing.Ignore
         xmlSettings.XmlResolver = Nothing
+        ' eny.encrypt turns lower-case letters into control characters, written as character
+        ' references, so the reader must not reject them.
+        xmlSettings.CheckCharacters = False
         Using dataReader As XmlReader = XmlReader.Create(dataFile, xmlSettings)
             ds.ReadXml(dataReader)
         End Using

@@ -901,9 +901,8 @@ Partial Public Class Form1
         If source.Length = 0 Then Return String.Empty
         Dim sb As New StringBuilder(source.Length, source.Length)
         For i As Integer = 0 To source.Length - 1
-            ' The range ends at 65373, so 65374 passes through unchanged. For example, "Ａ" (65313)
-            ' becomes "A" (65).
-            If AscW(source.Chars(i)) >= 65281 AndAlso AscW(source.Chars(i)) <= 65373 Then
+            ' The range is 65281 to 65374. For example, "Ａ" (65313) becomes "A" (65).
+            If AscW(source.Chars(i)) >= 65281 AndAlso AscW(source.Chars(i)) <= 65374 Then
                 sb.Append(Microsoft.VisualBasic.ChrW(AscW(source.Chars(i)) - 65248))
             ElseIf AscW(source.Chars(i)) = 12288 Then
                 sb.Append(" "c)

@@ -89,7 +89,7 @@ Partial Public Class Form1
 
     Private allowClose As Boolean = False  ''上传门户网站时，不警示是否保存 
     Dim newfilestr As String = ""
-    Private XMLurl As String = "http://tz.regcenter.example/TZXML/Tongzhi.xml"
+    Private XMLurl As String = System.Configuration.ConfigurationManager.AppSettings("XMLurl")
 
     Private toolStrip1 As System.Windows.Forms.ToolStrip
     Private statusStrip1 As System.Windows.Forms.StatusStrip
