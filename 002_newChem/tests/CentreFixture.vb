@@ -14,10 +14,6 @@ Public Class CentreFixture
     Public Sub New()
         Dim config As New XmlDocument()
         config.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
-        ' Mono's first web service proxy hands the configuration over to System.Web, which, in an
-        ' AppDomain without an entry assembly such as xunit's, reads System.Web.dll.config beside
-        ' the tests instead; a copy there keeps the proxies' URLs.
-        File.Copy(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "System.Web.dll.config"), True)
         Dim url As New Uri(config.SelectSingleNode("configuration/appSettings/add[@key='UpWebService']/@value").Value)
         Dim exe As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../stubs/CentreService/site/bin/CentreService.exe"))
         Directory.CreateDirectory(DataDir)
