@@ -847,19 +847,19 @@ Partial Public Class Form1
     ''' <summary>
     ''' Writes each character of the box followed by a marker: 斜体 when it is italic, 上标 for a char
     ''' offset of 6 and 下标 for -6. For example, "H2O" with a subscript 2 becomes "H2下标O". Any other
-    ''' offset is lost.
+    ''' offset is lost. Spaces are kept, leading ones too; line feeds are dropped.
     ''' </summary>
     Public Function FormtStrSave(ByVal rtext As RichTextBox) As String
         Dim tmpstr As String = ""
-        ' Only the trimmed text length is walked. Each character is trimmed as well, so spaces
-        ' produce nothing in the output.
-        Dim intTmpStep As Integer = rtext.Text.Trim.Length
+        ' The whole text is walked and each character is kept as it is, so spaces, leading ones
+        ' too, stay in the output.
+        Dim intTmpStep As Integer = rtext.Text.Length
         If intTmpStep > 0 Then
             For n As Integer = 0 To intTmpStep - 1
                 ' Select moves the box's own selection, so the user's selection is changed by this
                 ' call.
                 rtext.Select(n, 1)
-                Dim tmpCstr As String = rtext.SelectedText.Trim
+                Dim tmpCstr As String = rtext.SelectedText
                 tmpstr += tmpCstr
                 If rtext.SelectionFont.Italic = True Then
                     tmpstr += "斜体"
