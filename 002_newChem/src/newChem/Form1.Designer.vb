@@ -124,7 +124,7 @@ Partial Class Form1
         Me.物质信息 = New System.Windows.Forms.TabPage
         Me.timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.splitContainer1 = New System.Windows.Forms.SplitContainer
-        Me.webBrowser1 = New System.Windows.Forms.WebBrowser
+        Me.webBrowser1 = New WebBrowser
         label8 = New System.Windows.Forms.Label
         f首选传真号码Label = New System.Windows.Forms.Label
         f首选联系电话Label = New System.Windows.Forms.Label

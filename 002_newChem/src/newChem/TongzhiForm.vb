@@ -1,6 +1,7 @@
 Namespace newChem
     ''' <summary>
-    ''' Notice window opened at start when the feed asks for it; shows the notice page at its URL.
+    ''' Notice window opened at start when the feed asks for it; shows the notice page at its URL
+    ''' (here through the WebBrowser stand-in of stubs/, which shows the page's text).
     ''' </summary>
     Public Class TongzhiForm
         Inherits System.Windows.Forms.Form
