@@ -724,6 +724,8 @@ Partial Class Form1
         Me.f化学分子式RTFRichTextBox.Name = "f化学分子式RTFRichTextBox"
         Me.f化学分子式RTFRichTextBox.Size = New System.Drawing.Size(500, 89)
         Me.f化学分子式RTFRichTextBox.TabIndex = 24
+        AddHandler Me.f化学分子式RTFRichTextBox.TextChanged, AddressOf Me.f化学分子式RTFRichTextBox_TextChanged
+        AddHandler Me.f化学分子式RTFRichTextBox.KeyDown, AddressOf Me.f化学分子式RTFRichTextBox_KeyDown
         '
         'f英文化学名RTFRichTextBox
         '
@@ -732,6 +734,8 @@ Partial Class Form1
         Me.f英文化学名RTFRichTextBox.Name = "f英文化学名RTFRichTextBox"
         Me.f英文化学名RTFRichTextBox.Size = New System.Drawing.Size(500, 89)
         Me.f英文化学名RTFRichTextBox.TabIndex = 23
+        AddHandler Me.f英文化学名RTFRichTextBox.TextChanged, AddressOf Me.f英文化学名RTFRichTextBox_TextChanged
+        AddHandler Me.f英文化学名RTFRichTextBox.KeyDown, AddressOf Me.f英文化学名RTFRichTextBox_KeyDown
         '
         'f中文化学名RTFRichTextBox
         '
@@ -741,6 +745,8 @@ Partial Class Form1
         Me.f中文化学名RTFRichTextBox.Name = "f中文化学名RTFRichTextBox"
         Me.f中文化学名RTFRichTextBox.Size = New System.Drawing.Size(500, 89)
         Me.f中文化学名RTFRichTextBox.TabIndex = 22
+        AddHandler Me.f中文化学名RTFRichTextBox.TextChanged, AddressOf Me.f中文化学名RTFRichTextBox_TextChanged
+        AddHandler Me.f中文化学名RTFRichTextBox.KeyDown, AddressOf Me.f中文化学名RTFRichTextBox_KeyDown
         '
         'label19
         '
