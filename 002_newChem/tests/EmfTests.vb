@@ -1,5 +1,4 @@
 Imports System.Drawing.Printing
-Imports System.Runtime.Serialization
 Imports EditMolecularFormula
 
 Public Class EmfTests
@@ -73,10 +72,7 @@ Public Class EmfTests
 
     <Fact>
     Public Sub Form1SaveKeepsSpaces()
-        ' Form1's constructor is skipped: xunit builds Form1Tests' forms at the same time, and two
-        ' forms built at once collide inside Mono's file dialogs. FormtStrSave uses only its argument.
-        Dim f As newChem.Form1 = CType(FormatterServices.GetUninitializedObject(GetType(newChem.Form1)), newChem.Form1)
-        GC.SuppressFinalize(f)
+        Dim f As New newChem.Form1()
         Dim rtb As New RichTextBox()
         rtb.Text = " a b "
         Assert.Equal(" a b ", f.FormtStrSave(rtb))

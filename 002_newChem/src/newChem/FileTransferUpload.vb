@@ -20,7 +20,8 @@ Namespace newChem
         Protected Overrides Sub OnDoWork(ByVal e As DoWorkEventArgs)
             Dim svs As New 查新客户端.WebSvsUpload.UpWebService()
             Dim remoteName As String = strSN & "\" & Path.GetFileName(LocalFilePath)
-            Using fs As FileStream = File.OpenRead(LocalFilePath)
+            ' The local hash is taken from the chunks as they are sent.
+            Using md5 As MD5 = MD5.Create(), fs As FileStream = File.OpenRead(LocalFilePath)
                 Dim total As Long = fs.Length
                 Dim offset As Long = 0
                 Dim buffer(ChunkSize - 1) As Byte
@@ -34,17 +35,15 @@ Namespace newChem
                     Dim chunk(n - 1) As Byte
                     Array.Copy(buffer, chunk, n)
                     svs.AppendChunk(remoteName, chunk, offset)
+                    md5.TransformBlock(chunk, 0, n, Nothing, 0)
                     offset += n
                     ReportProgress(If(total = 0, 100, CInt(offset * 100 \ total)), "已上传 " & GetFileSize(offset) & " / " & GetFileSize(total))
                 Loop While offset < total
+                md5.TransformFinalBlock(buffer, 0, 0)
+                If svs.CheckFileHash(remoteName) <> Convert.ToBase64String(md5.Hash) Then
+                    Throw New IOException("服务器上的文件与本地文件校验不一致，请重新上传。")
+                End If
             End Using
-            Dim localHash As String
-            Using md5 As MD5 = MD5.Create(), fs As FileStream = File.OpenRead(LocalFilePath)
-                localHash = Convert.ToBase64String(md5.ComputeHash(fs))
-            End Using
-            If svs.CheckFileHash(remoteName) <> localHash Then
-                Throw New IOException("服务器上的文件与本地文件校验不一致，请重新上传。")
-            End If
         End Sub
     End Class
 End Namespace
