@@ -81,6 +81,54 @@ Public Class UploadTests
         Assert.Equal(64 * 1024, New FileInfo(storedFile).Length)
     End Sub
 
+    ''' <summary>
+    ''' Uploads a 1000-byte file named after the serial through FormUp as the user does: the serial
+    ''' given, the file chosen (what btnBrowse_Click sets), 开始上传 clicked, each message box
+    ''' answered with its default button. With dropLog the log is deleted once the window is open.
+    ''' </summary>
+    <Theory>
+    <InlineData("CX00UP", ".PDF", False)>
+    <InlineData("CX00U-", ".pdf", False)>
+    <InlineData("CX00UP", ".pdf", True)>
+    Public Sub FormUploadIsCheckedAndLoggedAsDone(ByVal head As String, ByVal ext As String, ByVal dropLog As Boolean)
+        Dim serial As String = head & Guid.NewGuid().ToString("N").Substring(0, 14).ToUpperInvariant()
+        localFile = Path.Combine(centre.DataDir, serial & ext)
+        File.WriteAllBytes(localFile, New Byte(999) {})
+        Dim log As String = Path.Combine(centre.DataDir, serial & ".log")
+        Dim context As SynchronizationContext = SynchronizationContext.Current
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Dim form As New FormUp(serial, 0)
+        SetPriv(form, "dataFile", log)
+        form.Show()
+        If dropLog Then File.Delete(log)
+        GetPriv(form, "openFileDialog1").FileName = localFile
+        GetPriv(form, "txtFilePath").Text = localFile
+        SetPriv(form, "FileName", Path.GetFileName(localFile))
+        SetPriv(form, "BDFileSize", FileTransferBase.GetFileSize(1000))
+        Dim answer As New System.Windows.Forms.Timer() With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.OfType(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                        box.AcceptButton.PerformClick()
+                                    Next
+                                End Sub
+        answer.Start()
+        Dim button As Button = GetPriv(form, "btnStartStop")
+        button.PerformClick()
+        Dim worker As FileTransferUpload = GetPriv(form, "fileTransferUpload1")
+        Dim until As DateTime = DateTime.Now.AddSeconds(60)
+        While (worker.IsBusy OrElse button.Text = "取消") AndAlso DateTime.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        answer.Dispose()
+        form.Close()
+        SynchronizationContext.SetSynchronizationContext(context)
+        Dim doc As New Xml.XmlDocument()
+        doc.Load(log)
+        Assert.Equal("上传成功！", doc.SelectSingleNode("Log/LogNode[last()]/状态")?.InnerText)
+        Assert.True(File.Exists(Path.Combine(centre.DataDir, "uploads", serial.Replace("-", ""), Path.GetFileName(localFile))))
+    End Sub
+
     <Fact>
     Public Sub SizeTextUsesBytesKBAndMB()
         Assert.Equal("500 B", FileTransferBase.GetFileSize(500))

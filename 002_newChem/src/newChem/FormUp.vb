@@ -52,7 +52,7 @@ Namespace newChem
 
         ''' <summary>
         ''' Builds the empty log document only when the file is missing; a failed save only shows a
-        ''' message, so later loads of dataFile depend on it existing.
+        ''' message, and the completion handler then starts the log anew.
         ''' </summary>
         Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs)
             textBox1.Text = sns
@@ -104,8 +104,9 @@ Namespace newChem
                 '执行后台异步操作上传文件
                 fileTransferUpload1.LocalFilePath = txtFilePath.Text
 
-                ' Hyphens are removed, e.g. CX00-ABCD-0102-0304 becomes CX00ABCD01020304.
-                fileTransferUpload1.strSN = textBox1.Text.Trim().Replace("-", "")
+                ' Full-width input becomes ASCII and hyphens are removed, as for the existence
+                ' check, e.g. CX00-ABCD-0102-0304 becomes CX00ABCD01020304.
+                fileTransferUpload1.strSN = ToDBC(textBox1.Text.Trim()).Replace("-", "")
                 ' Progress and the result come back on the UI thread through
                 ' fileTransfer_ProgressChanged and fileTransferUpload1_RunWorkerCompleted.
                 fileTransferUpload1.RunWorkerAsync()
@@ -149,10 +150,9 @@ Namespace newChem
 
                     If cba = 0 Then '0申请人，1审核人
                         ' A name shorter than 4 characters throws here and is reported by the
-                        ' catch below; the test is case-sensitive, so only lower-case ".pdf"
-                        ' passes.
+                        ' catch below; ".pdf" passes in any case, as the dialog's filter offers.
                         Dim sext As String = sFileName.Substring(sFileName.Length - 4, 4)
-                        If sext <> ".pdf" Then
+                        If sext.ToLower() <> ".pdf" Then
                             MessageBox.Show("请检查文件格式,仅支持PDF格式文件！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Return
                         End If
@@ -226,7 +226,7 @@ Namespace newChem
         End Sub
 
         Private Sub btnRefreshFiles_Click(ByVal sender As Object, ByVal e As EventArgs)
-            workerGetFileList.RunWorkerAsync()
+            If Not workerGetFileList.IsBusy Then workerGetFileList.RunWorkerAsync()
         End Sub
 
         ''' <summary>
@@ -239,12 +239,17 @@ Namespace newChem
         End Sub
 
         Private Sub fileTransferUpload1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-            ' Trimmed only; the remote size path below uses it with any hyphens kept.
-            Dim strSN As String = textBox1.Text.Trim()
+            ' Normalised as for the upload, so the remote size path below names the folder written.
+            Dim strSN As String = ToDBC(textBox1.Text.Trim()).Replace("-", "")
             Dim svsup As 查新客户端.WebSvsUpload.UpWebService = New 查新客户端.WebSvsUpload.UpWebService()
             '在LOG文件中写入XML文件；
             Dim xmldoc As XmlDocument = New XmlDocument()
-            xmldoc.Load(dataFile)
+            Try
+                xmldoc.Load(dataFile)
+            Catch
+                ' A missing or unreadable log starts again from an empty Log root.
+                xmldoc.LoadXml("<?xml version=""1.0""?><Log />")
+            End Try
             Dim node As XmlNode = xmldoc.CreateElement("LogNode")
             Dim state As String = ""
             If e.Error IsNot Nothing Then
@@ -271,6 +276,7 @@ Namespace newChem
                                 MessageBox.Show("上传成功！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                             Else
+                                state = "上传失败！"
                                 statusText.Text = ChrW(&H201C) & openFileDialog1.FileName & ChrW(&H201D) & "上传失败！"
                                 toolStripProgressBar1.Visible = False
 
@@ -278,6 +284,7 @@ Namespace newChem
 
                             End If
                         Catch ex As Exception
+                            state = "上传失败！"
                             statusText.Text = ChrW(&H201C) & openFileDialog1.FileName & ChrW(&H201D) & "上传失败！"
                             toolStripProgressBar1.Visible = False
                             MessageBox.Show("上传失败，请检查网络连接后重新上传！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -304,8 +311,7 @@ Namespace newChem
             Dim nodeSN As XmlElement = xmldoc.CreateElement("SN")
             Dim nodeST As XmlElement = xmldoc.CreateElement("结束时间")
             Dim nodeState As XmlElement = xmldoc.CreateElement("状态")
-            ' With no file chosen, the entry is written with empty child elements; state stays
-            ' empty on the size-mismatch and exception paths.
+            ' With no file chosen, the entry is written with empty child elements.
             If openFileDialog1.FileName.Trim() <> "" Then
                 nodeFN.InnerText = openFileDialog1.FileName.Trim()
                 nodeSN.InnerText = textBox1.Text.Trim()
