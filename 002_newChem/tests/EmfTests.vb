@@ -71,10 +71,25 @@ Public Class EmfTests
     End Sub
 
     <Fact>
-    Public Sub Form1SaveKeepsSpaces()
+    Public Sub Form1SaveKeepsSpacesAndReadTrimsThem()
         Dim f As New newChem.Form1()
         Dim rtb As New RichTextBox()
         rtb.Text = " a b "
         Assert.Equal(" a b ", f.FormtStrSave(rtb))
+        f.FormtStrRead(rtb, " H2下标O ")
+        Assert.Equal("H2O", rtb.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CtrlVPastesTheClipboardTextEveryTime()
+        Dim f As New newChem.Form1()
+        Dim box As EMF = GetPriv(f, "f中文化学名RTFRichTextBox")
+        Clipboard.SetText(" sodium chloride ")
+        For i As Integer = 1 To 2
+            Dim e As New KeyEventArgs(Keys.Control Or Keys.V)
+            CallPriv(f, "f中文化学名RTFRichTextBox_KeyDown", box, e)
+            Assert.Equal("sodium chloride", box.FormtStrSave())
+            Assert.True(e.SuppressKeyPress)
+        Next
     End Sub
 End Class

@@ -98,5 +98,17 @@ Public Class Form1Tests
         Assert.Equal(New Size(40, 30), pic.Size)
         Assert.True(pic.GetPixel(15, 10).B > 200 AndAlso pic.GetPixel(15, 10).R < 60)
         Assert.Equal("", GetPriv(g, "sn"))
+
+        Ctl(f, "radioButton1").Checked = True
+        CallPriv(f, "Save")
+        CallPriv(g, "ViewTob")
+        Assert.True(Ctl(g, "radioButton1").Checked)
+        Assert.False(Ctl(g, "radioButton3").Checked)
+    End Sub
+
+    <Fact>
+    Public Sub FileNameTooWideForTheLabelIsShortened()
+        Dim f As New Form1()
+        Assert.Equal("...", f.StringFormat(f.Font, "文件名称:a.gif; 文件长度:5 KB", 1, 5))
     End Sub
 End Class

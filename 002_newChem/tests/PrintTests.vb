@@ -40,6 +40,9 @@ Public Class PrintTests
             Form1Tests.Ctl(f, "CAStextBox2").Text = cas
             Assert.Equal("", PrintV(f))
         Next
+        Form1Tests.Ctl(f, "radioButton1").Checked = True
+        Assert.Equal("", PrintV(f))
+        Form1Tests.Ctl(f, "radioButton1").Checked = False
         Form1Tests.Ctl(f, "CAStextBox2").Text = "7732-18-4"
         Assert.Contains("CAS号", PrintV(f))
         Form1Tests.Ctl(f, "CAStextBox2").Text = "7732-18-5"

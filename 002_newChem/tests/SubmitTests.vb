@@ -46,6 +46,15 @@ Public Class SubmitTests
         Assert.Equal(0, CInt(obj.InsertNewChaXin(sn, cx)))
     End Sub
 
+    <Fact>
+    Public Sub WaitWindowClosesWhenClosedRightAfterItIsShown()
+        Dim f As New Form1()
+        f.Showf("正在提交数据，请稍候...")
+        f.Closef()
+        Dim flash As Form = GetPriv(f, "flash")
+        Assert.True(Threading.SpinWait.SpinUntil(Function() flash.DialogResult = DialogResult.Cancel, 10000))
+    End Sub
+
     <Theory>
     <InlineData("<NewChem><Table><a>1</a></Table></NewChem>", False, False)>
     <InlineData("<NewChem><Table><NNS>x</NNS></Table></NewChem>", True, False)>

@@ -17,7 +17,7 @@ Partial Public Class Form1
         Dim StrArray() As String = New String() {"上标", "下标", "斜体"}
 
 
-        Dim cLong As Integer = tbox.Length
+        Dim cLong As Integer = tbox.Trim().Length
         Dim nStr As String = tbox.Trim()
         Dim aStr As String = ""
         Dim aStrL As ArrayList = New ArrayList()
@@ -339,8 +339,8 @@ Partial Public Class Form1
             PrintError = PrintError & "请填写办公传真" & vbLf & vbCr
         End If
 
-        ' radioButton3 is the only notification choice this check accepts.
-        If radioButton3.Checked = False Then
+        ' Any of the three notification choices is accepted.
+        If radioButton1.Checked = False AndAlso radioButton2.Checked = False AndAlso radioButton3.Checked = False Then
             PrintError = PrintError & "请选择结果通知方式" & vbLf & vbCr
         End If
 

@@ -130,10 +130,10 @@ Partial Public Class Form1
 
 
             If Me.sn = "" Then
-                ' SN is "CX", then RndNum(6), then the time as yyMMddhhmmss. Once issued, it is
+                ' SN is "CX", then RndNum(6), then the time as yyMMddHHmmss. Once issued, it is
                 ' kept in strPrintSN, and a number already loaded from the file (sn) is reused
                 ' instead.
-                code = "CX" & RndNum(6) & Date.Now.ToString("yyMMddhhmmss")
+                code = "CX" & RndNum(6) & Date.Now.ToString("yyMMddHHmmss")
             Else
                 code = sn
             End If
@@ -820,6 +820,8 @@ Partial Public Class Form1
                         pexWidth = 0
                         pexHeight = bm.Height
                         pexWidth = bm.Width
+                        bm.Dispose()
+                        pStream.Dispose()
 
                         '设定最大宽度和高度
                         Dim bili As Single = Me.Width * 0.5

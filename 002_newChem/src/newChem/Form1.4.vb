@@ -711,8 +711,8 @@ Partial Public Class Form1
 
                     Dim userAgent00 As Integer = obj.InsertNewChaXin(sn, CX)
 
-                    ' Only a return of 1 counts as success. Any other value leaves the file
-                    ' without UPD.
+                    ' Only a return of 1 counts as success. Any other value closes the wait
+                    ' window, says so and leaves the file without UPD.
                     If userAgent00 = 1 Then
                         Closef()
                         MessageBox.Show("提交成功，请及时上传签章的技术判别报告，按照缴费要求汇款转账并认真填写缴费账务核对信息表！", "提交提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -749,6 +749,9 @@ Partial Public Class Form1
                         toolStripButton2.Enabled = False
                         newfilestr = dataFile
                         intPrint = 0
+                    Else
+                        Closef()
+                        MessageBox.Show("提交未被服务器接受，请稍候再试！", "提交提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
 
                 End If
@@ -939,10 +942,10 @@ Partial Public Class Form1
     Private Sub f中文化学名RTFRichTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.Control AndAlso e.KeyCode = Keys.V Then
             Dim mytext As String = Clipboard.GetText(TextDataFormat.Text)
-            ' Clearing the clipboard after reading means the RichTextBox's own paste finds
-            ' nothing, so only the trimmed plain text is kept. The pasted text replaces the whole
-            ' content, not the selection, and the clipboard is emptied for other programs too.
-            Clipboard.Clear()
+            ' The key press is suppressed, so the RichTextBox's own paste does not run and only
+            ' the trimmed plain text is kept. The pasted text replaces the whole content, not the
+            ' selection; the clipboard keeps its text for the next paste.
+            e.SuppressKeyPress = True
             f中文化学名RTFRichTextBox.Text = mytext.Trim()
         End If
     End Sub
@@ -951,7 +954,7 @@ Partial Public Class Form1
         If e.Control AndAlso e.KeyCode = Keys.V Then
             Dim mytext As String = Clipboard.GetText(TextDataFormat.Text)
             ' Same as the Chinese-name box: trimmed plain text replaces all content.
-            Clipboard.Clear()
+            e.SuppressKeyPress = True
             f英文化学名RTFRichTextBox.Text = mytext.Trim()
         End If
     End Sub
@@ -960,7 +963,7 @@ Partial Public Class Form1
         If e.Control AndAlso e.KeyCode = Keys.V Then
             Dim mytext As String = Clipboard.GetText(TextDataFormat.Text)
             ' Same as the Chinese-name box: trimmed plain text replaces all content.
-            Clipboard.Clear()
+            e.SuppressKeyPress = True
             f化学分子式RTFRichTextBox.Text = mytext.Trim()
         End If
     End Sub

@@ -352,17 +352,17 @@ Partial Public Class Form1
                     U结果通知方式 = ""
                 End Try
 
-                ' Only the values "2" and "" change the radio buttons. Any other value leaves them
-                ' as they were before loading.
+                ' "0", "1" and "2" check radioButton1, 2 and 3 (as Save writes them); any other
+                ' value, "" too, leaves all three unchecked.
                 If U结果通知方式 = "2" Then
                     radioButton1.Checked = False
                     radioButton2.Checked = False
                     radioButton3.Checked = True
 
                 End If
-                If U结果通知方式 = "" Then
-                    radioButton1.Checked = False
-                    radioButton2.Checked = False
+                If U结果通知方式 <> "2" Then
+                    radioButton1.Checked = (U结果通知方式 = "0")
+                    radioButton2.Checked = (U结果通知方式 = "1")
                     radioButton3.Checked = False
 
                 End If
@@ -559,8 +559,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub Closef()
-        ' Showf must have run first; otherwise flash is Nothing. The close is marshalled onto the
+        ' Showf must have run first; otherwise flash is Nothing. Its thread may not have created
+        ' the dialog yet, so this waits for the handle; the close is then marshalled onto the
         ' thread that owns the dialog whenever the caller is on a different thread.
+        Threading.SpinWait.SpinUntil(Function() flash.IsHandleCreated OrElse flash.IsDisposed)
         If flash.InvokeRequired Then
             flash.Invoke(New Action(AddressOf Me.DoCloseJob))
         Else
@@ -697,7 +699,8 @@ Partial Public Class Form1
         tmpWidth = width - size.Width
         ' Fallback path. Characters are added from the start until the text reaches the width
         ' minus the "..." width. Index -= 1 steps back one place, so Substring(0, Index) keeps
-        ' only characters before the one that crossed the limit.
+        ' only characters before the one that crossed the limit; when the first character
+        ' already crosses it, only "..." is left.
         For Index = 0 To str.Length - 1
             tmpStr += str(Index).ToString
             size = Me.CreateGraphics.MeasureString(tmpStr, ft)
@@ -707,7 +710,7 @@ Partial Public Class Form1
             End If
         Next
 
-        res = str.Substring(0, Index) + "..."
+        res = str.Substring(0, Math.Max(Index, 0)) + "..."
         Return res
 
     End Function
@@ -724,7 +727,9 @@ Partial Public Class Form1
             Dim fi As System.IO.FileInfo = New System.IO.FileInfo(openFileDialog1.FileName)
             ' The limit is 100 KB (100 × 1024 bytes); a file of exactly 102400 bytes is rejected.
             If fi.Length < 102400 Then
-                ' Image.FromFile keeps the file open for as long as the image is in use.
+                ' Image.FromFile keeps the file open for as long as the image is in use, so the
+                ' image it replaces is released first.
+                If f结构式PictureBox.Image IsNot Nothing Then f结构式PictureBox.Image.Dispose()
                 f结构式PictureBox.Image = Drawing.Image.FromFile(openFileDialog1.FileName)
                 If f结构式PictureBox.Image.Height > f结构式PictureBox.Height _
                 Or f结构式PictureBox.Image.Width > f结构式PictureBox.Width Then
@@ -761,6 +766,7 @@ Partial Public Class Form1
         ' Cancel is the default button, so the picture is cleared only after an explicit OK.
         Dim dr As DialogResult = MessageBox.Show("将要清除已显示的结构式图片，点击［确定/Yes］即可清除", "提示：", MessageBoxButtons.OKCancel, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2)
         If dr = Windows.Forms.DialogResult.OK Then
+            If f结构式PictureBox.Image IsNot Nothing Then f结构式PictureBox.Image.Dispose()
             f结构式PictureBox.Image = Nothing
             SelectPic = False
             FileNemeLabel.Text = ""
