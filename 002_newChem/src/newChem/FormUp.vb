@@ -239,8 +239,8 @@ Namespace newChem
         End Sub
 
         Private Sub fileTransferUpload1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-            ' Normalised as for the upload, so the remote size path below names the folder written.
-            Dim strSN As String = ToDBC(textBox1.Text.Trim()).Replace("-", "")
+            ' The serial the upload used, so the remote size path below names the folder written.
+            Dim strSN As String = fileTransferUpload1.strSN
             Dim svsup As 查新客户端.WebSvsUpload.UpWebService = New 查新客户端.WebSvsUpload.UpWebService()
             '在LOG文件中写入XML文件；
             Dim xmldoc As XmlDocument = New XmlDocument()
