@@ -269,7 +269,7 @@ Namespace newChem
             Me.Name = "FormUp"
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
             Me.Text = "文件上传"
-            AddHandler Me.Load, AddressOf Me.Form1_Load
+            AddHandler Me.Load, AddressOf Me.FormUp_Load
             Me.statusStrip1.ResumeLayout(False)
             Me.statusStrip1.PerformLayout()
             Me.tabControl1.ResumeLayout(False)

@@ -13,12 +13,12 @@ Namespace newChem
         ''' Role flag set by the constructors; only 0 runs the file-name checks in
         ''' btnStartStop_Click.
         ''' </summary>
-        Dim cba As Integer
+        Dim userRole As Integer
         '定义停止标志，如果为true则停止上传
-        Private sp As Boolean
-        Dim sns As String = ""
+        Private stopUpload As Boolean
+        Dim prefillSN As String = ""
         ''' <summary>
-        ''' The log file has no extension; Form1_Load creates it with a Log root, and the completion
+        ''' The log file has no extension; FormUp_Load creates it with a Log root, and the completion
         ''' handler appends under that root.
         ''' </summary>
         Dim dataFile As String = Application.StartupPath & "\Log"
@@ -36,26 +36,26 @@ Namespace newChem
         ''' <summary>
         ''' Prefills the serial box with value and sets the role.
         ''' </summary>
-        Public Sub New(ByVal value As String, ByVal abc As Integer)
+        Public Sub New(ByVal value As String, ByVal role As Integer)
             InitializeComponent()
-            sns = value
-            cba = abc
+            prefillSN = value
+            userRole = role
         End Sub
 
         ''' <summary>
         ''' Sets the role only; the serial box starts empty.
         ''' </summary>
-        Public Sub New(ByVal abc As Integer)
+        Public Sub New(ByVal role As Integer)
             InitializeComponent()
-            cba = abc
+            userRole = role
         End Sub
 
         ''' <summary>
         ''' Builds the empty log document only when the file is missing; a failed save only shows a
         ''' message, and the completion handler then starts the log anew.
         ''' </summary>
-        Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs)
-            textBox1.Text = sns
+        Private Sub FormUp_Load(ByVal sender As Object, ByVal e As EventArgs)
+            textBox1.Text = prefillSN
 
             If System.IO.File.Exists(dataFile) = False Then '如果文件不存在，则创建文件
                 Dim xmldoc As XmlDocument = New System.Xml.XmlDocument()
@@ -82,8 +82,7 @@ Namespace newChem
                 FileName = openFileDialog1.SafeFileName
                 If System.IO.File.Exists(openFileDialog1.FileName) Then
                     Dim fi As FileInfo = New FileInfo(openFileDialog1.FileName)
-                    Dim filelong As Long = fi.Length
-                    BDFileSize = FileTransferBase.GetFileSize(filelong)
+                    BDFileSize = FileTransferBase.GetFileSize(fi.Length)
                     lblFileSizeUpload.Text = "文件大小：" & BDFileSize
                 End If
             End If
@@ -148,7 +147,7 @@ Namespace newChem
                     Dim sFilePath As String = openFileDialog1.FileName
                     Dim sFileName As String = Path.GetFileName(sFilePath)
 
-                    If cba = 0 Then '0申请人，1审核人
+                    If userRole = 0 Then '0申请人，1审核人
                         ' A name shorter than 4 characters throws here and is reported by the
                         ' catch below; ".pdf" passes in any case, as the dialog's filter offers.
                         Dim sext As String = sFileName.Substring(sFileName.Length - 4, 4)
@@ -161,10 +160,10 @@ Namespace newChem
                             MessageBox.Show("请检查文件名格式,存在多余字符！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Return
                         End If
-                        Dim SNNN As String = sFileName.Substring(0, 20)
+                        Dim fileSN As String = sFileName.Substring(0, 20)
                         ' The serial is compared as typed, trimmed only, with no hyphen or
                         ' full-width normalization.
-                        If SNNN <> SN Then
+                        If fileSN <> SN Then
                             MessageBox.Show("申请人文件名应为SN号", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Return
                         End If
@@ -173,9 +172,6 @@ Namespace newChem
                     Select Case btnStartStop.Text
                         '如果当前操作是开始上传，那么在开始之前，询问其是否已经上传过。
                         Case "开始上传"
-                            '获取文件的完整路径并分解
-                            Dim sFilePathu As String = openFileDialog1.FileName
-                            Dim sFileNameu As String = Path.GetFileName(sFilePathu)
                             Dim svsup As 查新客户端.WebSvsUpload.UpWebService = New 查新客户端.WebSvsUpload.UpWebService()
 
                             ' Full-width input is turned into ASCII before the remote path is
@@ -183,7 +179,7 @@ Namespace newChem
                             Dim upsn As String = ToDBC(textBox1.Text.Trim())
 
                             '如果文件存在，则提示，是否要重新上传。
-                            If svsup.GetFileExists(upsn.Replace("-", "") & "\" & sFileNameu) Then
+                            If svsup.GetFileExists(upsn.Replace("-", "") & "\" & sFileName) Then
                                 Dim dr As DialogResult = MessageBox.Show("该文件已上传，是否要重新进行上传？", "提示：", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                                 If dr = DialogResult.OK Then '如果确定，则上传。
                                     vup()
@@ -199,7 +195,7 @@ Namespace newChem
 
                             ' Set before CancelAsync so the completion handler can report a cancel
                             ' even when e.Cancelled is false.
-                            sp = True
+                            stopUpload = True
                             toolStripProgressBar1.Visible = False
                             ' This only requests a stop; RunWorkerCompleted still fires later and
                             ' writes the log entry.
@@ -260,7 +256,7 @@ Namespace newChem
             Else
                 If Not e.Cancelled Then
                     ' Covers a cancel that ended the worker without setting e.Cancelled.
-                    If sp = True Then
+                    If stopUpload = True Then
                         state = "上传被取消。"
                         statusText.Text = state
                     Else
@@ -335,7 +331,7 @@ Namespace newChem
                 MessageBox.Show("写入日志文件出错，请获取管理员权限或者将软件安装到非系统盘中。具体信息：" & ee.Message, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' Reset even when the log write fails, so the next upload starts uncancelled.
-            sp = False
+            stopUpload = False
 
         End Sub
 
