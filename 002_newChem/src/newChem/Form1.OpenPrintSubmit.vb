@@ -22,7 +22,6 @@ Partial Public Class Form1
     Private Sub toolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.openFileDialog1.InitialDirectory = dataFile
         Me.openFileDialog1.Filter = "cx Files(*.cx)|*.cx"
-        Dim mypath As String = System.Windows.Forms.Application.ExecutablePath
         If Me.openFileDialog1.ShowDialog() = DialogResult.OK Then
             ' sn is cleared before Read() so a serial left over from the previously opened file
             ' cannot enable submission for this one.
@@ -415,7 +414,6 @@ Partial Public Class Form1
                     Dim sd1 As New SaveFileDialog
                     sd1.Filter = "cx文件(*.cx)|*.cx"
                     sd1.Title = "化学物质技术判别报告"
-                    Dim mypath As String = System.Windows.Forms.Application.ExecutablePath
                     ' The default name gets a suffix of underscore, two-digit year, month and day,
                     ' then underscore, hour, minute and second.
                     sd1.FileName = "化学物质技术判别报告" + System.DateTime.Now.ToString("_yyMMdd_HHmmss")
@@ -616,8 +614,8 @@ Partial Public Class Form1
                         MessageBox.Show("我中心根据提交信息，给出判别结果。请慎重核对查新信息，特此提醒！（点击确定继续）", "重要提示：", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         ' The backslash is integer division. For example, with a form width of
                         ' 1000 and a panel width of 400, Left becomes 500 - 200 = 300.
-                        panel2.Left = Convert.ToInt32(Me.Width \ 2 - panel2.Width \ 2)
-                        panel2.Top = Convert.ToInt32(Me.Height \ 2 - panel2.Height \ 2)
+                        panel2.Left = Me.Width \ 2 - panel2.Width \ 2
+                        panel2.Top = Me.Height \ 2 - panel2.Height \ 2
                         panel2.Visible = True
                         toolStrip1.Enabled = False
                         tabControl1.Enabled = False
@@ -701,19 +699,19 @@ Partial Public Class Form1
                 Showf("正在提交数据，请稍候...")
                 ' A return of 1 means the service already holds this serial, so nothing is
                 ' inserted.
-                Dim userAgent As Integer = obj.CheckChaXin(sn)
+                Dim checkResult As Integer = obj.CheckChaXin(sn)
 
-                If userAgent = 1 Then
+                If checkResult = 1 Then
                     Closef()
                     MessageBox.Show("该化学物质技术判别报告已经提交过！", "提交提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
                 Else
 
-                    Dim userAgent00 As Integer = obj.InsertNewChaXin(sn, CX)
+                    Dim insertResult As Integer = obj.InsertNewChaXin(sn, CX)
 
                     ' Only a return of 1 counts as success. Any other value closes the wait
                     ' window, says so and leaves the file without UPD.
-                    If userAgent00 = 1 Then
+                    If insertResult = 1 Then
                         Closef()
                         MessageBox.Show("提交成功，请及时上传签章的技术判别报告，按照缴费要求汇款转账并认真填写缴费账务核对信息表！", "提交提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         blChange = False
@@ -790,9 +788,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Function asc(ByVal [character] As String) As Integer
         If [character].Length = 1 Then
-            Dim assic As System.Text.ASCIIEncoding = New System.Text.ASCIIEncoding()
-            Dim intAsciiCode As Integer = CInt(assic.GetBytes([character])(0))
-            Return intAsciiCode
+            Dim ascii As System.Text.ASCIIEncoding = New System.Text.ASCIIEncoding()
+            Return ascii.GetBytes([character])(0)
         Else
             Return 0
         End If
@@ -900,21 +897,19 @@ Partial Public Class Form1
     Friend Shared Function ConvertQB(ByVal source As String) As String
         ' source must not be Nothing. The output never exceeds the input length because each
         ' character maps to exactly one character, so capacity and max capacity equal the length.
-        Dim result As String = ""
         If source.Length = 0 Then Return String.Empty
         Dim sb As New StringBuilder(source.Length, source.Length)
         For i As Integer = 0 To source.Length - 1
             ' The range is 65281 to 65374. For example, "Ａ" (65313) becomes "A" (65).
             If AscW(source.Chars(i)) >= 65281 AndAlso AscW(source.Chars(i)) <= 65374 Then
-                sb.Append(Microsoft.VisualBasic.ChrW(AscW(source.Chars(i)) - 65248))
+                sb.Append(ChrW(AscW(source.Chars(i)) - 65248))
             ElseIf AscW(source.Chars(i)) = 12288 Then
                 sb.Append(" "c)
             Else
                 sb.Append(source.Chars(i))
             End If
         Next
-        result = sb.ToString()
-        Return result
+        Return sb.ToString()
     End Function
 #End Region
 

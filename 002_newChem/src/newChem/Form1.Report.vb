@@ -13,10 +13,6 @@ Partial Public Class Form1
 
 #End Region
 
-#Region "属性声明"
-
-#End Region
-
 #Region "打印方法"
     Private Sub printDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 
@@ -479,11 +475,11 @@ Partial Public Class Form1
         Dim newWidth As Double = 0
         Dim newHeight As Double = 0
 
-        Dim oldWidth As Double = Convert.ToDouble(width)
-        Dim oldHeight As Double = Convert.ToDouble(height)
+        Dim oldWidth As Double = width
+        Dim oldHeight As Double = height
 
-        Dim borderWidth As Double = Convert.ToDouble(maxWidth)
-        Dim borderHeight As Double = Convert.ToDouble(maxHeight)
+        Dim borderWidth As Double = maxWidth
+        Dim borderHeight As Double = maxHeight
 
         If oldWidth < borderWidth AndAlso oldHeight < borderHeight Then
             newWidth = oldWidth
@@ -513,16 +509,16 @@ Partial Public Class Form1
         ' The bound keeps Substring(x, 3) inside the string. It is re-evaluated after every
         ' Replace, because the string grows as tags are inserted.
         While x < strT1.Length - 2
-            If strT1.Substring(x, 3).Substring(1, 2).ToString = "斜体" Then
+            If strT1.Substring(x, 3).Substring(1, 2) = "斜体" Then
                 ' Replace changes every occurrence of the same three characters at once, not only
                 ' the one at x.
-                strT1 = strT1.Replace(strT1.Substring(x, 3).ToString, "<I>" & strT1.Substring(x, 3).Substring(0, 1).ToString & "</I>")
+                strT1 = strT1.Replace(strT1.Substring(x, 3), "<I>" & strT1.Substring(x, 3).Substring(0, 1) & "</I>")
             End If
-            If strT1.Substring(x, 3).Substring(1, 2).ToString = "上标" Then
-                strT1 = strT1.Replace(strT1.Substring(x, 3).ToString, "<SUP>" & strT1.Substring(x, 3).Substring(0, 1).ToString & "</SUP>")
+            If strT1.Substring(x, 3).Substring(1, 2) = "上标" Then
+                strT1 = strT1.Replace(strT1.Substring(x, 3), "<SUP>" & strT1.Substring(x, 3).Substring(0, 1) & "</SUP>")
             End If
-            If strT1.Substring(x, 3).Substring(1, 2).ToString = "下标" Then
-                strT1 = strT1.Replace(strT1.Substring(x, 3).ToString, "<SUB>" & strT1.Substring(x, 3).Substring(0, 1).ToString & "</SUB>")
+            If strT1.Substring(x, 3).Substring(1, 2) = "下标" Then
+                strT1 = strT1.Replace(strT1.Substring(x, 3), "<SUB>" & strT1.Substring(x, 3).Substring(0, 1) & "</SUB>")
             End If
 
             x += 1
@@ -816,8 +812,6 @@ Partial Public Class Form1
                         bm.Save(Application.StartupPath + "\MolPic.jpg")
 
                         Dim pexHeight, pexWidth As Single
-                        pexHeight = 0
-                        pexWidth = 0
                         pexHeight = bm.Height
                         pexWidth = bm.Width
                         bm.Dispose()

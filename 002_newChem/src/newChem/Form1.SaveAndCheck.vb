@@ -104,8 +104,7 @@ Partial Public Class Form1
         xmlDoc.Load(Me.dataFile)
         Dim selectNodes As XmlNodeList = xmlDoc.SelectSingleNode("NewChem").ChildNodes
         For Each xn As XmlNode In selectNodes
-            Dim xe As XmlElement = CType(xn, XmlElement)
-            xe.ParentNode.RemoveChild(xe)
+            xn.ParentNode.RemoveChild(xn)
         Next
         Dim root As XmlNode = xmlDoc.SelectSingleNode("NewChem")
         Dim xElem0 As XmlElement = xmlDoc.CreateElement("Table")
@@ -128,12 +127,12 @@ Partial Public Class Form1
         If f国家ComboBox.SelectedIndex = 0 Then
 
 
-            Dim xXTS As XmlElement = xmlDoc.CreateElement("TTS")
-            xXTS.InnerText = dorravan.eny.encrypt(f国家ComboBox.Text)
-            xElem0.AppendChild(xXTS)
-            Dim xXXTS As XmlElement = xmlDoc.CreateElement("CEP")
-            xXXTS.InnerText = dorravan.eny.encrypt(f省ComboBox.Text)
-            xElem0.AppendChild(xXXTS)
+            Dim xTTS As XmlElement = xmlDoc.CreateElement("TTS")
+            xTTS.InnerText = dorravan.eny.encrypt(f国家ComboBox.Text)
+            xElem0.AppendChild(xTTS)
+            Dim xCEP As XmlElement = xmlDoc.CreateElement("CEP")
+            xCEP.InnerText = dorravan.eny.encrypt(f省ComboBox.Text)
+            xElem0.AppendChild(xCEP)
             Dim xTYI As XmlElement = xmlDoc.CreateElement("TYI")
             xTYI.InnerText = dorravan.eny.encrypt(f市ComboBox.Text)
             xElem0.AppendChild(xTYI)
@@ -141,12 +140,12 @@ Partial Public Class Form1
             xEUA.InnerText = dorravan.eny.encrypt(f地区ComboBox.Text)
             xElem0.AppendChild(xEUA)
         Else
-            Dim xXTS As XmlElement = xmlDoc.CreateElement("TTS")
-            xXTS.InnerText = dorravan.eny.encrypt(f国家ComboBox.Text)
-            xElem0.AppendChild(xXTS)
-            Dim xXXTS As XmlElement = xmlDoc.CreateElement("CEP")
-            xXXTS.InnerText = ""
-            xElem0.AppendChild(xXXTS)
+            Dim xTTS As XmlElement = xmlDoc.CreateElement("TTS")
+            xTTS.InnerText = dorravan.eny.encrypt(f国家ComboBox.Text)
+            xElem0.AppendChild(xTTS)
+            Dim xCEP As XmlElement = xmlDoc.CreateElement("CEP")
+            xCEP.InnerText = ""
+            xElem0.AppendChild(xCEP)
             Dim xTYI As XmlElement = xmlDoc.CreateElement("TYI")
             xTYI.InnerText = ""
             xElem0.AppendChild(xTYI)
@@ -225,13 +224,13 @@ Partial Public Class Form1
             f结构式PictureBox.Image.Save(mstream, Imaging.ImageFormat.Jpeg)
             mstream.Flush()
             Dim pic As Byte() = mstream.ToArray()
-            Dim xjG As XmlElement = xmlDoc.CreateElement("CDK")
-            xjG.SetAttribute("VRF", eny.encrypt(Convert.ToBase64String(pic)))
-            xElem0.AppendChild(xjG)
+            Dim xCDK As XmlElement = xmlDoc.CreateElement("CDK")
+            xCDK.SetAttribute("VRF", eny.encrypt(Convert.ToBase64String(pic)))
+            xElem0.AppendChild(xCDK)
         Else
-            Dim xjG As XmlElement = xmlDoc.CreateElement("CDK")
-            xjG.SetAttribute("VRF", "")
-            xElem0.AppendChild(xjG)
+            Dim xCDK As XmlElement = xmlDoc.CreateElement("CDK")
+            xCDK.SetAttribute("VRF", "")
+            xElem0.AppendChild(xCDK)
         End If
         root.AppendChild(xElem0)
         xmlDoc.Save(dataFile)
@@ -311,8 +310,8 @@ Partial Public Class Form1
         If f首选EmailTextBox.Text = "" Then
             PrintError = PrintError & "请填写电子邮件地址" & vbLf & vbCr
         End If
-        If f首选EmailTextBox.Text.Replace(" ", "").ToString <> "" Then
-            If Not isEmail(f首选EmailTextBox.Text.Replace(" ", "").ToString) Then
+        If f首选EmailTextBox.Text.Replace(" ", "") <> "" Then
+            If Not isEmail(f首选EmailTextBox.Text.Replace(" ", "")) Then
                 PrintError = PrintError & "电子邮件地址格式不正确;" & vbLf
             End If
         End If
@@ -377,7 +376,6 @@ Partial Public Class Form1
                 Dim saveFileDialog1 As New SaveFileDialog
                 saveFileDialog1.Filter = "cx文件(*.cx)|*.cx"
                 saveFileDialog1.Title = "化学物质技术判别报告"
-                Dim exePath As String = Application.ExecutablePath
 
 
                 ' The default name carries a yyMMdd_HHmmss timestamp, so saves made at different

@@ -1,4 +1,3 @@
-Imports eny
 Imports EditMolecularFormula
 Namespace newChem
 Partial Public Class Form1

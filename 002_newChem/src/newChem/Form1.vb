@@ -236,7 +236,7 @@ Partial Public Class Form1
         ' Values are read into a buffer of 255 characters, so longer values come back cut off. A
         ' missing key gives "".
         Dim temp As System.Text.StringBuilder = New System.Text.StringBuilder(255)
-        Dim i As Integer = GetPrivateProfileString(Section, Key, "", temp, 255, filepath)
+        GetPrivateProfileString(Section, Key, "", temp, 255, filepath)
         Return temp.ToString
     End Function
 
@@ -436,11 +436,11 @@ Partial Public Class Form1
         ' of each /NewChem/Table/CDK node. If there are several such nodes, the last one decoded
         ' stays in the picture box.
         Try
-            Dim Mydsf As XmlDocument = New XmlDocument
-            Mydsf.Load(dataFile)
-            Dim Mydsfnode As XmlNodeList = Mydsf.SelectNodes("/NewChem/Table/CDK")
-            For Each nodeResultsetRow As XmlNode In Mydsfnode
-                U结构式 = eny.encrypt(nodeResultsetRow.Attributes(0).InnerText)
+            Dim xmlDoc As XmlDocument = New XmlDocument
+            xmlDoc.Load(dataFile)
+            Dim xmlNodes As XmlNodeList = xmlDoc.SelectNodes("/NewChem/Table/CDK")
+            For Each xn As XmlNode In xmlNodes
+                U结构式 = eny.encrypt(xn.Attributes(0).InnerText)
 
                 ' The attribute text, after passing through eny.encrypt, is read as Base64 image
                 ' bytes. A bad Base64 string or unreadable image data falls to the Catch below,
@@ -608,7 +608,7 @@ Partial Public Class Form1
 
         groupBox2.Width = tabControl1.Width - (22)
         ' Example: a groupBox2 height of 500 gives a panel1 height of 300.
-        panel1.Height = Convert.ToInt32(Convert.ToDouble(groupBox2.Height) * 0.6)
+        panel1.Height = Convert.ToInt32(groupBox2.Height * 0.6)
 
         f中文化学名RTFRichTextBox.Width = Me.Width - label2.Width - (53)
         f英文化学名RTFRichTextBox.Width = f中文化学名RTFRichTextBox.Width
@@ -650,8 +650,8 @@ Partial Public Class Form1
         button4.Top = label4.Top + 25
         label19.Top = button4.Top + 30
         If panel2.Visible Then
-            panel2.Left = Convert.ToInt32((Me.Width) \ 2 - panel2.Width \ 2)
-            panel2.Top = Convert.ToInt32((Me.Height) \ 2 - panel2.Height \ 2)
+            panel2.Left = Me.Width \ 2 - panel2.Width \ 2
+            panel2.Top = Me.Height \ 2 - panel2.Height \ 2
         End If
     End Sub
     ''' <summary>
@@ -740,7 +740,7 @@ Partial Public Class Form1
                 End If
                 ' The size is shown in KB rounded away from zero, e.g. 51712 bytes = 50.5 KB,
                 ' shown as 51 KB.
-                FN = "文件名称:" & IO.Path.GetFileName(openFileDialog1.FileName).ToString & "; 文件长度:" & Convert.ToString(Math.Round(fi.Length / 1024, 0, MidpointRounding.AwayFromZero)) & " KB"
+                FN = "文件名称:" & IO.Path.GetFileName(openFileDialog1.FileName) & "; 文件长度:" & Convert.ToString(Math.Round(fi.Length / 1024, 0, MidpointRounding.AwayFromZero)) & " KB"
 
                 If Me.CreateGraphics.MeasureString(FN, FileNemeLabel.Font).Width > FileNemeLabel.Width Then
                     FileNemeLabel.Text = StringFormat(FileNemeLabel.Font, FN, FileNemeLabel.Width, 5)
