@@ -23,8 +23,7 @@ namespace dorravan
         //加密算法
         public static string encrypt(string str) 
         {
-            string r = str;
-            char[] n = r.ToCharArray();
+            char[] n = str.ToCharArray();
             for (int i = 0; i < n.Length; i++)
             {
                 // 123 only flips the low 7 bits, so each char stays in its 128-char block and may
@@ -32,10 +31,9 @@ namespace dorravan
                 int t = n[i] ^ 123;
                 n[i] = (char)t;
             }
-            r = new string(n);
-            return r;
+            return new string(n);
         }
-        //doube型计算算法
+        //double型计算算法
         public static double encrypt(double f)
         {
             byte[] t = BitConverter.GetBytes(f);
@@ -43,8 +41,7 @@ namespace dorravan
             // an odd value or NaN; a second call restores the exact bits.
             for (int i = 0; i < t.Length; i++)
                 t[i] = (byte)(t[i] ^ 123);
-            f = BitConverter.ToDouble(t, 0);
-            return f;
+            return BitConverter.ToDouble(t, 0);
         }
     }
 }
