@@ -98,7 +98,7 @@ Public Class UploadTests
         Dim context As SynchronizationContext = SynchronizationContext.Current
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim form As New FormUp(serial, 0)
-        SetPriv(form, "dataFile", log)
+        SetPriv(form, "logFile", log)
         form.Show()
         If dropLog Then File.Delete(log)
         GetPriv(form, "openFileDialog1").FileName = localFile

@@ -21,7 +21,7 @@ Namespace newChem
         ''' The log file has no extension; FormUp_Load creates it with a Log root, and the completion
         ''' handler appends under that root.
         ''' </summary>
-        Dim dataFile As String = Application.StartupPath & "\Log"
+        Dim logFile As String = Application.StartupPath & "\Log"
         Dim FileName As String = ""
         ''' <summary>
         ''' Holds the formatted local size, not a byte count; success is decided by comparing it as
@@ -57,14 +57,14 @@ Namespace newChem
         Private Sub FormUp_Load(ByVal sender As Object, ByVal e As EventArgs)
             textBox1.Text = prefillSN
 
-            If System.IO.File.Exists(dataFile) = False Then '如果文件不存在，则创建文件
+            If System.IO.File.Exists(logFile) = False Then '如果文件不存在，则创建文件
                 Dim xmldoc As XmlDocument = New System.Xml.XmlDocument()
                 Dim xmldecl As System.Xml.XmlDeclaration = xmldoc.CreateXmlDeclaration("1.0", Nothing, Nothing)
                 xmldoc.AppendChild(xmldecl)
                 Dim xmlelem As System.Xml.XmlElement = xmldoc.CreateElement("", "Log", "")
                 xmldoc.AppendChild(xmlelem)
                 Try
-                    xmldoc.Save(dataFile)
+                    xmldoc.Save(logFile)
                 Catch ee As Exception
                     MessageBox.Show("写入日志文件出错，请获取管理员权限或者将软件安装到非系统盘中。具体信息：" & ee.Message, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
@@ -241,7 +241,7 @@ Namespace newChem
             '在LOG文件中写入XML文件；
             Dim xmldoc As XmlDocument = New XmlDocument()
             Try
-                xmldoc.Load(dataFile)
+                xmldoc.Load(logFile)
             Catch
                 ' A missing or unreadable log starts again from an empty Log root.
                 xmldoc.LoadXml("<?xml version=""1.0""?><Log />")
@@ -323,7 +323,7 @@ Namespace newChem
             xmldoc.DocumentElement.AppendChild(node)
             Try
                 ' Overwrites the log file with the whole document.
-                Dim xtw As XmlTextWriter = New XmlTextWriter(dataFile, Nothing)
+                Dim xtw As XmlTextWriter = New XmlTextWriter(logFile, Nothing)
                 xtw.Formatting = Formatting.Indented
                 xmldoc.WriteContentTo(xtw)
                 xtw.Close()
@@ -356,9 +356,9 @@ Namespace newChem
         ''' table, and the grid keeps its old data.
         ''' </summary>
         Private Sub tabControl1_Click(ByVal sender As Object, ByVal e As EventArgs)
-            If System.IO.File.Exists(dataFile) = True Then
+            If System.IO.File.Exists(logFile) = True Then
                 Dim ds As DataSet = New DataSet()
-                ds.ReadXml(dataFile)
+                ds.ReadXml(logFile)
                 If ds.Tables.Count <> 0 Then
                     Dim dt As DataTable = ds.Tables(0)
                     Dim dv As DataView = dt.DefaultView
